@@ -21,8 +21,8 @@ Public Class frmMainTests
     Return f
   End Function
 
-  Private Shared Sub ClickOn(ByVal f As Form, ByVal sControl As String)
-    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.Controls(sControl), {EventArgs.Empty})
+  Private Shared Sub ClickOn(ByVal c As Control)
+    GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     Application.DoEvents()
   End Sub
 
@@ -77,11 +77,11 @@ Public Class frmMainTests
   Public Sub NextAndBackShowOneSketch()
     Dim f As frmMain = StartForm()
     Try
-      ClickOn(f, "picNext")
+      ClickOn(f.picNext)
       Assert.Equal("Sketch 2  (Downstream)", f.Text)
       Assert.False(f.pic1.Visible)
       Assert.True(f.pic2.Visible)
-      ClickOn(f, "picBack")
+      ClickOn(f.picBack)
       Assert.Equal("Sketch 1 (Upstream)", f.Text)
       Assert.True(f.pic1.Visible)
       Assert.False(f.pic2.Visible)
@@ -96,7 +96,7 @@ Public Class frmMainTests
     Try
       Dim f As frmMain = StartForm()
       f.SetBounds(60, 70, 330, 350)
-      ClickOn(f, "picEnd")
+      ClickOn(f.picEnd)
       Assert.True(f.IsDisposed)
       Assert.Equal({"WINDOW-frmMain=60,70,330,350"}, IO.File.ReadAllLines(_sSettings))
       Using f2 As frmMain = StartForm()
