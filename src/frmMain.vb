@@ -124,7 +124,7 @@ Public Class frmMain
     pic1.Visible = True
   End Sub
 
-  Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picEnd.Click
+  Private Sub picEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picEnd.Click
     Me.Close()
   End Sub
 End Class
