@@ -7,19 +7,17 @@ Public Class frmMain
   End Sub
 
   Public Shared Sub SaveWindowLocation(ByVal f As Form, ByVal sConfig As String, ByVal bIncludeSize As Boolean)
-    Dim sWinName = f.Name
     Dim sWinLoc As String = f.Left.ToString & "," & f.Top.ToString
     If bIncludeSize Then
       sWinLoc &= "," & f.Width & "," & f.Height.ToString
     End If
-    pelritoUtils.SetSetting("WINDOW-" & sWinName, sWinLoc, sConfig)
+    pelritoUtils.SetSetting("WINDOW-" & f.Name, sWinLoc, sConfig)
   End Sub
 
   Public Shared Function RestoreWindowLocation(ByVal f As Form, ByVal sConfig As String) As Boolean
     ' Read the last saved position of a form from the configuration file
     ' Return true if the value was read from the config file.
-    Dim sWinName = f.Name
-    Dim sWinLoc As String = pelritoUtils.GetSetting("WINDOW-" & sWinName, sConfig, -1)
+    Dim sWinLoc As String = pelritoUtils.GetSetting("WINDOW-" & f.Name, sConfig, -1)
     ' With no comma there is no saved entry, and the form keeps its designer position.
     If sWinLoc.Contains(",") = False Then
       Return False
